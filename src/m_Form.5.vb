@@ -117,7 +117,8 @@ Partial Public Class m_Form
         Dim mCplDesc As String
 
         Dim aRes As String = System.Environment.SystemDirectory.ToString
-        aCpl = System.IO.Directory.GetFiles(aRes, "*.cpl")
+        ' Mono has no system folder (SystemDirectory is ""), so its applets are skipped there.
+        aCpl = If(aRes = "", New String() {}, System.IO.Directory.GetFiles(aRes, "*.cpl"))
         For Each strA As String In aCpl
             ' Mid is 1-based and LastIndexOf is 0-based, so +2 starts just past the last
             ' backslash. For "C:\W\x.cpl", LastIndexOf gives 4 and Mid from 6 gives "x.cpl".
