@@ -64,11 +64,9 @@ Partial Public Class m_Form
             hKey.Delete_Value(1, KEY_SYSTEM, "NoDispCPL")
         End If
         If CheckGeneral.GetItemChecked(4) = True Then ' Window key
-            ' Registry value names are case-insensitive, so "NoWinkeys" here matches "NoWinKeys"
-            ' read in mGetSecurity.
-            hKey.Set_NumValue(1, KEY_EXPLORER, "NoWinkeys", 1)
+            hKey.Set_NumValue(1, KEY_EXPLORER, "NoWinKeys", 1)
         Else
-            hKey.Delete_Value(1, KEY_EXPLORER, "NoWinkeys")
+            hKey.Delete_Value(1, KEY_EXPLORER, "NoWinKeys")
         End If
         If CheckGeneral.GetItemChecked(5) = True Then 'Registry
             hKey.Set_NumValue(1, KEY_SYSTEM, "DisableRegistryTools", 1)

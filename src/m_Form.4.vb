@@ -103,7 +103,7 @@ Partial Public Class m_Form
         CheckSMXP.SetItemChecked(2, hKey.Get_Value(1, KEY_ADVANCED, "Start_ShowHelp") = "NO")
         CheckSMXP.SetItemChecked(3, hKey.Get_Value(1, KEY_ADVANCED, "Start_ShowSearch") = "NO")
         ' StartMenuFavorites is also item 11 of CheckSM. Both lists read and write the same value,
-        ' so whichever setter runs last decides it.
+        ' so mSetFinish gives both items the user's change before either setter runs.
         CheckSMXP.SetItemChecked(4, hKey.Get_Value(1, KEY_ADVANCED, "StartMenuFavorites") = "NO")
         CheckSMXP.SetItemChecked(5, hKey.Get_Value(1, KEY_ADVANCED, "Start_ShowMyDocs") = "NO")
         CheckSMXP.SetItemChecked(6, hKey.Get_Value(1, KEY_ADVANCED, "Start_ShowMyPics") = "NO")

@@ -139,7 +139,7 @@ Partial Public Class m_Form
             cMMCPL = Registry.CurrentUser.OpenSubKey("Control Panel\MMCPL").GetValueNames
             For Each strO As String In cMMCPL
                 mMMCPLPath = CStr(Registry.CurrentUser.OpenSubKey("Control Panel\MMCPL").GetValue(strO))
-                mMMCPL = Mid(mMMCPLPath, mMMCPLPath.LastIndexOf("\") + 2)
+                mMMCPL = Mid(mMMCPLPath, mMMCPLPath.LastIndexOfAny("\/".ToCharArray()) + 2)
                 mMMCPLDesc = FileVersionInfo.GetVersionInfo(mMMCPLPath).FileDescription.ToString
                 mMMCPL = mMMCPL & "  --  " & mMMCPLDesc
                 CheckControl.Items.Add(mMMCPL, True)
@@ -157,7 +157,7 @@ Partial Public Class m_Form
             cControlPanel = Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Control Panel\Cpls").GetValueNames
             For Each strC As String In cControlPanel
                 mControlPanelCpl = CStr(Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Control Panel\Cpls").GetValue(strC))
-                mControlPanel = Mid(mControlPanelCpl, mControlPanelCpl.LastIndexOf("\") + 2)
+                mControlPanel = Mid(mControlPanelCpl, mControlPanelCpl.LastIndexOfAny("\/".ToCharArray()) + 2)
                 mControlPanelCplDesc = FileVersionInfo.GetVersionInfo(mControlPanelCpl).FileDescription.ToString
                 mControlPanel = mControlPanel & "  --  " & mControlPanelCplDesc
                 CheckControl.Items.Add(mControlPanel, True)
@@ -271,9 +271,9 @@ Partial Public Class m_Form
             hKey.Delete_Value(1, KEY_UNISTALL, "NoAddRemovePrograms")
         End If
         If CheckSubControl.GetItemChecked(1) Then
-            hKey.Set_NumValue(1, KEY_UNISTALL, "NoremovePage", 1)
+            hKey.Set_NumValue(1, KEY_UNISTALL, "NoRemovePage", 1)
         Else
-            hKey.Delete_Value(1, KEY_UNISTALL, "NoremovePage")
+            hKey.Delete_Value(1, KEY_UNISTALL, "NoRemovePage")
         End If
         If CheckSubControl.GetItemChecked(2) Then
             hKey.Set_NumValue(1, KEY_UNISTALL, "NoAddFromCDorFloppy", 1)
@@ -369,7 +369,7 @@ Partial Public Class m_Form
         CheckInternetExplorer.SetItemChecked(3, hKey.Get_Value(1, KEY_EXPLORER, "Btn_Refresh") = "TWO")
         CheckInternetExplorer.SetItemChecked(4, hKey.Get_Value(1, KEY_EXPLORER, "Btn_Home") = "TWO")
         CheckInternetExplorer.SetItemChecked(5, hKey.Get_Value(1, KEY_EXPLORER, "Btn_Search") = "TWO")
-        CheckInternetExplorer.SetItemChecked(6, hKey.Get_Value(1, KEY_EXPLORER, "Btn_Farvorites") = "TWO")
+        CheckInternetExplorer.SetItemChecked(6, hKey.Get_Value(1, KEY_EXPLORER, "Btn_Favorites") = "TWO")
         CheckInternetExplorer.SetItemChecked(7, hKey.Get_Value(1, KEY_EXPLORER, "Btn_Folders") = "TWO")
         CheckInternetExplorer.SetItemChecked(8, hKey.Get_Value(1, KEY_EXPLORER, "Btn_Media") = "TWO")
         CheckInternetExplorer.SetItemChecked(9, hKey.Get_Value(1, KEY_EXPLORER, "Btn_History") = "TWO")
@@ -383,7 +383,7 @@ Partial Public Class m_Form
         CheckInternetExplorer.SetItemChecked(17, hKey.Get_Value(1, KEY_EXPLORER, "Btn_Cut") = "TWO")
         CheckInternetExplorer.SetItemChecked(18, hKey.Get_Value(1, KEY_EXPLORER, "Btn_Copy") = "TWO")
         CheckInternetExplorer.SetItemChecked(19, hKey.Get_Value(1, KEY_EXPLORER, "Btn_Paste") = "TWO")
-        CheckInternetExplorer.SetItemChecked(20, hKey.Get_Value(1, KEY_EXPLORER, "Btn_Ecoding") = "TWO")
+        CheckInternetExplorer.SetItemChecked(20, hKey.Get_Value(1, KEY_EXPLORER, "Btn_Encoding") = "TWO")
         CheckInternetExplorer.SetItemChecked(21, hKey.Get_Value(1, KEY_EXPLORER, "Btn_PrintPreview") = "TWO")
     End Sub
 

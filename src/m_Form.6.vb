@@ -475,6 +475,15 @@ Partial Public Class m_Form
     ''' independently, so a failure in one stops the routines after it.
     ''' </summary>
     Private Sub mSetFinish()
+        ' Items on two tabs that share one value: a change on either one goes to both first, so
+        ' that the setter running last writes it too.
+        Call mSyncShared(CheckGeneral, 8, CheckSM, 0, hKey.Get_Value(1, KEY_EXPLORER, "NoClose") = "YES")
+        Call mSyncShared(CheckExplorer, 0, CheckInternetExplorer, 25, hKey.Get_Value(1, KEY_EXPLORER, "NoToolbarCustomize") = "YES")
+        Call mSyncShared(CheckExplorer, 9, CheckInternetExplorer, 26, hKey.Get_Value(1, KEY_EXPLORER, "NoBandCustomize") = "YES")
+        Call mSyncShared(CheckSMXP, 4, CheckSM, 11, hKey.Get_Value(1, KEY_ADVANCED, "StartMenuFavorites") = "NO")
+        If CurrentUser.OpenSubKey(KEY_EXP).OpenSubKey("HideDesktopIcons") Is Nothing Then
+            Call mSyncShared(CheckDesktop, 2, CheckComputer, 4, hKey.Get_Value(1, KEY_NONENUM, "{208D2C60-3AEA-1069-A2D7-08002B30309D}") = "YES")
+        End If
         Call mSetDiskDrives()
         Call mSetExplorer()
         Call mSetLogon()
@@ -491,6 +500,17 @@ Partial Public Class m_Form
         Call mSetStartupOption()
         Call mSetMyComputer()
         Call mSetSecurity()
+    End Sub
+
+    ''' <summary>
+    ''' Both items were loaded with the stored state, so when they differ the user changed one of
+    ''' them, and both take the state that differs from the stored one.
+    ''' </summary>
+    Private Sub mSyncShared(ByVal listA As CheckedListBox, ByVal itemA As Integer, ByVal listB As CheckedListBox, ByVal itemB As Integer, ByVal stored As Boolean)
+        If listA.GetItemChecked(itemA) <> listB.GetItemChecked(itemB) Then
+            listA.SetItemChecked(itemA, Not stored)
+            listB.SetItemChecked(itemB, Not stored)
+        End If
     End Sub
 
 #End Region

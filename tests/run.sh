@@ -4,7 +4,7 @@
 set -e
 ROOT=$(cd "$(dirname "$0")/.." && pwd)
 P=$ROOT/.profile-test
-dotnet build "$ROOT/tests/TweakUI.Tests" -v q -nologo
+dotnet build "$ROOT/tests/TweakUI.Tests" -v q -nologo -clp:ErrorsOnly
 RUNNER=$(ls "${NUGET_PACKAGES:-$HOME/.nuget/packages}"/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
 rm -rf "$P"
 "$ROOT/stubs/profile.sh" "$P"
