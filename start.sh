@@ -8,5 +8,5 @@ P=${TWEAKUI_PROFILE:-$ROOT/.profile}
 EXE=$ROOT/src/bin/Debug/net48/TweakUI.exe
 [ -f "$EXE" ] || dotnet build "$ROOT/src" -v q
 export HOME="$P/home" MONO_REGISTRY_PATH="$P/registry" TMPDIR="$P/tmp" MONO_IOMAP=all PATH="$ROOT/stubs:$PATH"
-pgrep -x explorer >/dev/null || explorer >/dev/null 2>&1 &
+ps -C explorer -o stat= | grep -qv Z || (explorer >/dev/null 2>&1 &)
 exec "$P/bin/TweakUI" "$EXE"

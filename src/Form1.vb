@@ -206,10 +206,11 @@ Partial Public Class m_Form
         If Not mSCurrentValue Is Nothing Then
             mFilePaths = Directory.GetFiles(mSCurrentValue, "*.lnk")
             For Each mFilePath In mFilePaths
-                ' Mid is 1-based and LastIndexOf is 0-based, so +2 starts right after the last
-                ' backslash. For example, "C:\S\App.lnk" has its last "\" at 4, and Mid from 6
-                ' gives "App.lnk". The next line drops the 4-character ".lnk" to give "App".
-                mFileName = Mid(mFilePath, mFilePath.LastIndexOf("\") + 2)
+                ' Mid is 1-based and LastIndexOfAny is 0-based, so +2 starts right after the last
+                ' "\" or "/" (Mono returns "/" paths). For example, "C:\S\App.lnk" has its last
+                ' "\" at 4, and Mid from 6 gives "App.lnk". The next line drops the 4-character
+                ' ".lnk" to give "App".
+                mFileName = Mid(mFilePath, mFilePath.LastIndexOfAny("\/".ToCharArray()) + 2)
                 mFileName = Mid(mFileName, 1, mFileName.Length - 4)
                 Me.CheckStartup.Items.Add(mFileName & "  :  Startup menu -- Current User.")
             Next
@@ -225,7 +226,7 @@ Partial Public Class m_Form
         If Directory.Exists(mStartupValue) Then
             mFilePaths = Directory.GetFiles(mStartupValue, "*.lnk")
             For Each mFilePath In mFilePaths
-                mFileName = Mid(mFilePath, mFilePath.LastIndexOf("\") + 2)
+                mFileName = Mid(mFilePath, mFilePath.LastIndexOfAny("\/".ToCharArray()) + 2)
                 mFileName = Mid(mFileName, 1, mFileName.Length - 4)
                 Me.CheckStartup.Items.Add(mFileName & "  :  Startup menu -- All Users.")
             Next
@@ -372,9 +373,10 @@ Partial Public Class m_Form
         Dim Pro As Process()
         Dim pc As Process
 
-        ' The process list is taken before the prompt. Every "explorer" in it is killed, and one
-        ' new Explorer is started for each one killed.
-        Pro = Process.GetProcesses
+        ' The "explorer" processes are listed before the prompt. Every one is killed, and one new
+        ' Explorer is started for each one killed. Listing by name skips processes that end in the
+        ' meantime, whose name can no longer be read under Mono.
+        Pro = Process.GetProcessesByName("explorer")
         If MsgBox("Nếu cập nhật ngay bây giờ thì chương trình sẽ tắt các " & Chr(13) & "cửa sổ Explorer đang chạy của bạn. Bạn có chắc không?", MsgBoxStyle.Question Or MsgBoxStyle.YesNo, "De nghi xac nhan") = MsgBoxResult.Yes Then
             For Each pc In Pro
                 If pc.ProcessName = "explorer" Then
@@ -428,8 +430,8 @@ Partial Public Class m_Form
             ' A cancelled dialog leaves an empty FileName, which the length test rejects.
             If Not mFullPath Is Nothing And mFullPath.Length > 1 Then
                 ' The Run value is named after the file without its 4-character ".exe". For
-                ' example, "C:\Tools\App.exe" gives "App".
-                mFileName = mFullPath.ToString.Substring(mFullPath.LastIndexOf("\") + 1)
+                ' example, "C:\Tools\App.exe" gives "App", and so does "/tools/App.exe".
+                mFileName = mFullPath.ToString.Substring(mFullPath.LastIndexOfAny("\/".ToCharArray()) + 1)
                 mFileName = mFileName.Substring(0, mFileName.Length - 4)
                 hKey.Set_TextValue(1, Me.KEY_RUN, mFileName, mFullPath)
             End If

@@ -1,0 +1,208 @@
+Imports TweakUI
+
+''' <summary>The Start up tab, the Clean up tab and Update now, run from the form on the scratch profile.</summary>
+Public Class StartupCleanupTests
+    Private Const Shell As String = "Software\Microsoft\Windows\CurrentVersion\Explorer\Shell Folders"
+    Private Const ExplorerKey As String = "Software\Microsoft\Windows\CurrentVersion\Explorer\"
+    Private Shared ReadOnly UserStartup As String = CStr(Value(Registry.CurrentUser, Shell, "Startup"))
+    Private Shared ReadOnly AllUsersStartup As String = UserStartup.Substring(0, UserStartup.IndexOf("Settings\") + 9) & "All Users\Start Menu\Programs\Startup"
+
+    Private Shared Sub TickEntry(ByVal f As m_Form, ByVal entry As String)
+        Tick(f.CheckStartup, f.CheckStartup.Items.IndexOf(entry))
+    End Sub
+
+    <Fact>
+    Public Sub StartupListShowsShortcutsAndRunValuesTaggedWithTheirPlace()
+        File.WriteAllText(UserStartup & "\Notes.lnk", "")
+        File.WriteAllText(AllUsersStartup & "\Clock.lnk", "")
+        Seed(Registry.CurrentUser, RunKey, "Mail", "/opt/mail/mail.exe")
+        Seed(Registry.LocalMachine, RunKey, "Agent", "/opt/agent -q")
+        Try
+            WithForm(Sub(f)
+                         Dim entries As String() = f.CheckStartup.Items.Cast(Of String)().ToArray
+                         Assert.Contains("Notes  :  Startup menu -- Current User.", entries)
+                         Assert.Contains("Clock  :  Startup menu -- All Users.", entries)
+                         Assert.Contains("Mail  :   /opt/mail/mail.exe  --  Current User.", entries)
+                         Assert.Contains("Agent  :  /opt/agent -q  --  System.", entries)
+                     End Sub)
+        Finally
+            File.Delete(UserStartup & "\Notes.lnk")
+            File.Delete(AllUsersStartup & "\Clock.lnk")
+            Clear(Registry.CurrentUser, RunKey, "Mail")
+            Clear(Registry.LocalMachine, RunKey, "Agent")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub DeleteRemovesTheTickedUserRunEntryAndRebuildsTheList()
+        Seed(Registry.CurrentUser, RunKey, "Mail", "/opt/mail.exe")
+        Seed(Registry.CurrentUser, RunKey, "Keep", "/opt/keep.exe")
+        WithForm(Sub(f)
+                     f.MainTab.SelectedTab = f.TabStartUp
+                     TickEntry(f, "Mail  :   /opt/mail.exe  --  Current User.")
+                     f.BtnDelStartup.PerformClick()
+                     Assert.DoesNotContain("Mail  :   /opt/mail.exe  --  Current User.", f.CheckStartup.Items.Cast(Of String))
+                     Assert.Contains("Keep  :   /opt/keep.exe  --  Current User.", f.CheckStartup.Items.Cast(Of String))
+                     Assert.False(f.BtnDelStartup.Enabled)
+                 End Sub)
+        Assert.Null(Value(Registry.CurrentUser, RunKey, "Mail"))
+        Clear(Registry.CurrentUser, RunKey, "Keep")
+    End Sub
+
+    <Fact>
+    Public Sub DeleteFollowsTheSystemAndStartupMenuTagsToTheirPlaces()
+        File.WriteAllText(UserStartup & "\Notes.lnk", "")
+        File.WriteAllText(AllUsersStartup & "\Clock.lnk", "")
+        Seed(Registry.LocalMachine, RunKey, "Agent", "/opt/agent")
+        Seed(Registry.CurrentUser, RunKey, "Agent", "/opt/user-agent")
+        WithForm(Sub(f)
+                     f.MainTab.SelectedTab = f.TabStartUp
+                     TickEntry(f, "Notes  :  Startup menu -- Current User.")
+                     TickEntry(f, "Clock  :  Startup menu -- All Users.")
+                     TickEntry(f, "Agent  :  /opt/agent  --  System.")
+                     f.BtnDelStartup.PerformClick()
+                 End Sub)
+        Assert.False(File.Exists(UserStartup & "\Notes.lnk"))
+        Assert.False(File.Exists(AllUsersStartup & "\Clock.lnk"))
+        Assert.Null(Value(Registry.LocalMachine, RunKey, "Agent"))
+        Assert.Equal("/opt/user-agent", Value(Registry.CurrentUser, RunKey, "Agent"))
+        Clear(Registry.CurrentUser, RunKey, "Agent")
+    End Sub
+
+    <Fact>
+    Public Sub AddNewAddsARunValueNamedAfterThePickedProgramAndCancelAddsNothing()
+        Dim program As String = Path.Combine(Environment.GetEnvironmentVariable("HOME"), "programs", "Tool.exe")
+        Directory.CreateDirectory(Path.GetDirectoryName(program))
+        File.WriteAllText(program, "")
+        WithForm(Sub(f)
+                     f.MainTab.SelectedTab = f.TabStartUp
+                     Answer("Open", program)
+                     f.BtnNew.PerformClick()
+                     Assert.Contains("Tool  :   " & program & "  --  Current User.", f.CheckStartup.Items.Cast(Of String))
+                 End Sub)
+        Assert.Equal(program, Value(Registry.CurrentUser, RunKey, "Tool"))
+        Clear(Registry.CurrentUser, RunKey, "Tool")
+        Dim before As String = Snapshot()
+        WithForm(Sub(f)
+                     f.MainTab.SelectedTab = f.TabStartUp
+                     Answer("Cancel")
+                     f.BtnNew.PerformClick()
+                 End Sub)
+        Assert.Equal(before, Snapshot())
+    End Sub
+
+    <Fact>
+    Public Sub StartWithWindowsWritesAndRemovesTheTweakuiVNRunValueOnApply()
+        WithForm(Sub(f)
+                     f.MainTab.SelectedTab = f.TabStartUp
+                     f.Op_Startup.Checked = True
+                     f.BtnApply.PerformClick()
+                 End Sub)
+        Assert.Equal(GetType(m_Form).Assembly.Location, Value(Registry.CurrentUser, RunKey, "TweakuiVN"))
+        WithForm(Sub(f)
+                     Assert.True(f.Op_Startup.Checked)
+                     f.Op_Startup.Checked = False
+                     f.BtnApply.PerformClick()
+                 End Sub)
+        Assert.Null(Value(Registry.CurrentUser, RunKey, "TweakuiVN"))
+    End Sub
+
+    <Fact>
+    Public Sub EachCleanerEmptiesItsOwnTraceOnly()
+        Dim recent As String = CStr(Value(Registry.CurrentUser, Shell, "Recent"))
+        Dim cache As String = CStr(Value(Registry.CurrentUser, Shell, "Cache"))
+        Dim keys As String() = {ExplorerKey & "RunMRU", "Software\Microsoft\MediaPlayer\Player\RecentFileList", "Software\Microsoft\Internet Explorer\TypedURLs",
+                                ExplorerKey & "Wallpaper\MRU", ExplorerKey & "ComDlg32\LastVisitedMRU", ExplorerKey & "ComDlg32\OpenSaveMRU"}
+        ' For each cleaner in list order: lay its trace, and tell whether it is gone.
+        Dim lay As Action() = {
+            Sub() File.WriteAllText(recent & "\doc.lnk", ""),
+            Sub() Seed(Registry.CurrentUser, keys(0), "a", "notepad"),
+            Sub() Seed(Registry.CurrentUser, keys(1), "File0", "song.mp3"),
+            Sub() Seed(Registry.CurrentUser, keys(2), "url1", "http://example.com"),
+            Sub()
+                File.WriteAllText(cache & "\page.htm", "")
+                Seed(Registry.CurrentUser, "Software\Microsoft\Windows\CurrentVersion\Internet Settings\Cache", "Persistent", 1)
+            End Sub,
+            Sub() Seed(Registry.CurrentUser, keys(3), "0", "wall.bmp"),
+            Sub()
+                Seed(Registry.CurrentUser, keys(4), "a", "notepad.exe")
+                Seed(Registry.CurrentUser, keys(5), "a", "letter.txt")
+            End Sub,
+            Sub() Seed(Registry.CurrentUser, "Software\Microsoft\Windows\CurrentVersion\Applets\Regedit", "LastKey", "My Computer\HKEY_USERS"),
+            Sub() File.WriteAllText(Path.Combine(Path.GetTempPath, "junk.tmp"), "")}
+        Dim gone As Func(Of Boolean)() = {
+            Function() Directory.GetFiles(recent).Length = 0,
+            Function() Registry.CurrentUser.OpenSubKey(keys(0)).ValueCount = 0,
+            Function() Registry.CurrentUser.OpenSubKey(keys(1)).ValueCount = 0,
+            Function() Registry.CurrentUser.OpenSubKey(keys(2)).ValueCount = 0,
+            Function() Directory.GetFiles(cache).Length = 0 AndAlso 0.Equals(Value(Registry.CurrentUser, "Software\Microsoft\Windows\CurrentVersion\Internet Settings\Cache", "Persistent")),
+            Function() Registry.CurrentUser.OpenSubKey(keys(3)).ValueCount = 0,
+            Function() Registry.CurrentUser.OpenSubKey(keys(4)).ValueCount + Registry.CurrentUser.OpenSubKey(keys(5)).ValueCount = 0,
+            Function() "My Computer".Equals(Value(Registry.CurrentUser, "Software\Microsoft\Windows\CurrentVersion\Applets\Regedit", "LastKey")),
+            Function() Directory.GetFiles(Path.GetTempPath).Length = 0}
+        For Each act As Action In lay
+            act()
+        Next
+        ' Files in subfolders are not the cleaners' to delete.
+        Directory.CreateDirectory(recent & "\kept")
+        File.WriteAllText(recent & "\kept\old.lnk", "")
+        For Each cleaners As Integer() In {New Integer() {0, 2, 4, 6, 8}, New Integer() {1, 3, 5, 7}}
+            WithForm(Sub(f)
+                         f.MainTab.SelectedTab = f.TabCleanup
+                         For Each i As Integer In cleaners
+                             Tick(f.CheckClear, i)
+                         Next
+                         Answer("OK")
+                         f.BtnClean.PerformClick()
+                         Assert.Equal("Tác vụ dọn dẹp đã thực hiện thành công", LastText)
+                         Assert.Empty(f.CheckClear.CheckedIndices)
+                         Assert.False(f.BtnClean.Enabled)
+                     End Sub)
+            Assert.All(Enumerable.Range(0, 9), Sub(i) Assert.True(gone(i)() = (cleaners.Contains(i) Or i Mod 2 = 0), "cleaner " & i))
+        Next
+        Assert.True(File.Exists(recent & "\kept\old.lnk"))
+    End Sub
+
+    <Fact>
+    Public Sub MediaPlayerAndWallpaperCleanersPassOverMissingKeys()
+        Registry.CurrentUser.DeleteSubKeyTree("Software\Microsoft\MediaPlayer", False)
+        Registry.CurrentUser.DeleteSubKeyTree(ExplorerKey & "Wallpaper\MRU", False)
+        WithForm(Sub(f)
+                     f.MainTab.SelectedTab = f.TabCleanup
+                     Tick(f.CheckClear, 2)
+                     Tick(f.CheckClear, 5)
+                     Answer("OK")
+                     f.BtnClean.PerformClick()
+                 End Sub)
+        Assert.Equal("Tác vụ dọn dẹp đã thực hiện thành công", LastText)
+    End Sub
+
+    <Fact>
+    Public Sub UpdateNowRestartsExplorerOnYesOnly()
+        Dim explorer As Process = Process.Start("explorer")
+        Dim before As Integer() = {}
+        Try
+            WithForm(Sub(f)
+                         Assert.False(f.btnUpdate.Enabled)
+                         Tick(f.CheckSM, 5, f.CheckSM.GetItemChecked(5))
+                         f.BtnApply.PerformClick()
+                         Answer("No")
+                         f.btnUpdate.PerformClick()
+                         Assert.True(f.btnUpdate.Enabled)
+                         Assert.False(explorer.HasExited)
+                         ' A process that ends while the question waits.
+                         Process.Start("/bin/sleep", "0.1")
+                         before = Process.GetProcessesByName("explorer").Select(Function(p) p.Id).ToArray
+                         Answer("Yes")
+                         f.btnUpdate.PerformClick()
+                         Assert.False(f.btnUpdate.Enabled)
+                     End Sub)
+            Assert.True(explorer.WaitForExit(5000))
+            Assert.True(Threading.SpinWait.SpinUntil(Function() Process.GetProcessesByName("explorer").Any(Function(p) Not before.Contains(p.Id)), 5000))
+        Finally
+            For Each running As Process In Process.GetProcessesByName("explorer")
+                running.Kill()
+            Next
+        End Try
+    End Sub
+End Class
