@@ -31,7 +31,7 @@ key "$SW/run"
 key "$SW/internet settings"
 key "$CU/software/policies/microsoft"
 key "$CU/software/microsoft/internet explorer/typedurls"
-key "$CU/control panel/desktop"
+values "$CU/control panel/desktop" '<value name="MenuShowDelay" type="string">400</value>'
 U="Documents and Settings/User"
 values "$SW/explorer/shell folders" \
   "<value name=\"Recent\" type=\"string\">$(win "$U/Recent")</value>" \
