@@ -57,6 +57,8 @@ Partial Public Class m_Form
                 hKey.Delete_Value(1, KEY_DESKCLASSIC, "{871C5380-42A0-1069-A2EA-08002B30309D}")
             End If
         Else
+            ' Item 2 shares its NonEnum value with My Computer item 4, whose setter runs later.
+            mSyncShared(CheckDesktop, 2, CheckComputer, 4, hKey.Get_Value(1, KEY_NONENUM, "{208D2C60-3AEA-1069-A2D7-08002B30309D}") = "YES")
             If CheckDesktop.GetItemChecked(0) Then
                 hKey.Set_NumValue(1, KEY_NONENUM, "{20D04FE0-3AEA-1069-A2D8-08002B30309D}", 1)
             Else

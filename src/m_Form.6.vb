@@ -481,9 +481,6 @@ Partial Public Class m_Form
         Call mSyncShared(CheckExplorer, 0, CheckInternetExplorer, 25, hKey.Get_Value(1, KEY_EXPLORER, "NoToolbarCustomize") = "YES")
         Call mSyncShared(CheckExplorer, 9, CheckInternetExplorer, 26, hKey.Get_Value(1, KEY_EXPLORER, "NoBandCustomize") = "YES")
         Call mSyncShared(CheckSMXP, 4, CheckSM, 11, hKey.Get_Value(1, KEY_ADVANCED, "StartMenuFavorites") = "NO")
-        If CurrentUser.OpenSubKey(KEY_EXP).OpenSubKey("HideDesktopIcons") Is Nothing Then
-            Call mSyncShared(CheckDesktop, 2, CheckComputer, 4, hKey.Get_Value(1, KEY_NONENUM, "{208D2C60-3AEA-1069-A2D7-08002B30309D}") = "YES")
-        End If
         Call mSetDiskDrives()
         Call mSetExplorer()
         Call mSetLogon()
