@@ -20,7 +20,7 @@ Public Class RegistryVN
         End If
     End Function
 
-    ' Check the key exists, create it if missing
+    ' Check the key exists, create it and any missing parent if missing
     Function isExistKey(ByVal nSyskey As Integer, ByVal stKey As String) As Boolean
         Dim Sys_Key As RegistryKey
         Select Case nSyskey
@@ -35,8 +35,8 @@ Public Class RegistryVN
         End Select
 
         Try
-            If Sys_Key.OpenSubKey(Get_ParentKey(stKey)).OpenSubKey(Get_ChildKey(stKey)) Is Nothing Then
-                Sys_Key.OpenSubKey(Get_ParentKey(stKey), True).CreateSubKey(Get_ChildKey(stKey))
+            If Sys_Key.OpenSubKey(stKey) Is Nothing Then
+                Sys_Key.CreateSubKey(stKey)
             End If
             Return (True)
         Catch ex As Exception
@@ -125,6 +125,8 @@ Public Class RegistryVN
         count = Nothing
         stRe = Nothing
         Sys_Key.Close()
+        ' Reached only after a failed read, which reads as a missing value.
+        Return ("NULL")
     End Function
 
     ' Set REG_DWORD Value 

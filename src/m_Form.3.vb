@@ -161,9 +161,9 @@ Partial Public Class m_Form
         Next
         'noi dung
         I_Chisotruoc = 0
-        ' GetValue gives Nothing for a missing value and IsNumeric(Nothing) is False, so with no
-        ' NoDrives value the mask stays 0 and every drive remains checked.
-        If IsNumeric(Microsoft.Win32.Registry.CurrentUser.OpenSubKey(KEY_EXPLORER).GetValue("NoDrives")) Then I_Chisotruoc = CInt(Microsoft.Win32.Registry.CurrentUser.OpenSubKey(KEY_EXPLORER).GetValue("NoDrives"))
+        ' GetValue gives Nothing for a missing value or key and IsNumeric(Nothing) is False, so with
+        ' no NoDrives value the mask stays 0 and every drive remains checked.
+        If IsNumeric(Microsoft.Win32.Registry.CurrentUser.OpenSubKey(KEY_EXPLORER)?.GetValue("NoDrives")) Then I_Chisotruoc = CInt(Microsoft.Win32.Registry.CurrentUser.OpenSubKey(KEY_EXPLORER).GetValue("NoDrives"))
 
         Sum = ""
         j = 0

@@ -11,6 +11,8 @@ Public Class TabTests
 
     <Fact>
     Public Sub Security()
+        ' A profile without the Policies key: the form loads, and Apply creates the keys it writes.
+        Registry.CurrentUser.DeleteSubKeyTree(Policies.TrimEnd("\"c))
         WithForm(Sub(f)
                      Tick(f.CheckGeneral, 4)
                      Tick(f.CheckGeneral, 16)
