@@ -217,7 +217,7 @@ Partial Public Class m_Form
     Private Sub mGetMyComputer() 'hien icon
         CheckComputer.SetItemChecked(0, hKey.Get_Value(1, KEY_COMPUTER, "{20D04FE0-3AEA-1069-A2D8-08002B30309D}") = "YES")
         CheckComputer.SetItemChecked(1, hKey.Get_Value(1, KEY_EXPLORER, "NoSharedDocuments") = "YES")
-        CheckComputer.SetItemChecked(2, hKey.Get_Value(1, KEY_COMPUTER, "{21EC2O2O-3AEA-1O69-A2DD-08002b30309d}") = "YES")
+        CheckComputer.SetItemChecked(2, hKey.Get_Value(1, KEY_COMPUTER, "{21EC2020-3AEA-1069-A2DD-08002b30309d}") = "YES")
         CheckComputer.SetItemChecked(3, hKey.Get_Value(2, KEY_NONENUM, "{BDEADF00-C265-11d0-BCED-00A0C90AB50F}") = "YES")
         CheckComputer.SetItemChecked(4, hKey.Get_Value(1, KEY_NONENUM, "{208D2C60-3AEA-1069-A2D7-08002B30309D}") = "YES")
         CheckComputer.SetItemChecked(5, hKey.Get_Value(1, KEY_EXPLORER, "NoNetConnectDisconnect") = "YES")
@@ -241,9 +241,9 @@ Partial Public Class m_Form
             hKey.Delete_Value(1, KEY_EXPLORER, "NoSharedDocuments")
         End If
         If CheckComputer.GetItemChecked(2) = True Then 'control Panel
-            hKey.Set_NumValue(1, KEY_COMPUTER, "{21EC2O2O-3AEA-1O69-A2DD-08002b30309d}", 1)
+            hKey.Set_NumValue(1, KEY_COMPUTER, "{21EC2020-3AEA-1069-A2DD-08002b30309d}", 1)
         Else
-            hKey.Delete_Value(1, KEY_COMPUTER, "{21EC2O2O-3AEA-1O69-A2DD-08002b30309d}")
+            hKey.Delete_Value(1, KEY_COMPUTER, "{21EC2020-3AEA-1069-A2DD-08002b30309d}")
         End If
         If CheckComputer.GetItemChecked(3) = True Then 'network computer
             hKey.Set_NumValue(2, KEY_NONENUM, "{BDEADF00-C265-11d0-BCED-00A0C90AB50F}", 1)

@@ -125,9 +125,9 @@ Partial Public Class m_Form
             ' Mid is 1-based and LastIndexOf is 0-based, so +2 starts just past the last
             ' backslash. For "C:\W\x.cpl", LastIndexOf gives 4 and Mid from 6 gives "x.cpl".
             mCpl = Mid(strA, strA.LastIndexOf("\") + 2)
-            mCplDesc = FileVersionInfo.GetVersionInfo(strA).FileDescription.ToString
+            mCplDesc = FileVersionInfo.GetVersionInfo(strA).FileDescription
             ' SetControl and the loop below both rely on this "name  --  description" format to
-            ' split the name back out.
+            ' split the name back out. A file with no description gives "name  --  ".
             mCpl = mCpl & "  --  " & mCplDesc
             ' Appended applets start ticked. The loop at the end of this method unticks those that
             ' KEY_CONTROL marks "NO".
@@ -142,7 +142,7 @@ Partial Public Class m_Form
             For Each strO As String In cMMCPL
                 mMMCPLPath = CStr(Registry.CurrentUser.OpenSubKey("Control Panel\MMCPL").GetValue(strO))
                 mMMCPL = Mid(mMMCPLPath, mMMCPLPath.LastIndexOfAny("\/".ToCharArray()) + 2)
-                mMMCPLDesc = FileVersionInfo.GetVersionInfo(mMMCPLPath).FileDescription.ToString
+                mMMCPLDesc = FileVersionInfo.GetVersionInfo(mMMCPLPath).FileDescription
                 mMMCPL = mMMCPL & "  --  " & mMMCPLDesc
                 CheckControl.Items.Add(mMMCPL, True)
             Next
@@ -160,7 +160,7 @@ Partial Public Class m_Form
             For Each strC As String In cControlPanel
                 mControlPanelCpl = CStr(Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Control Panel\Cpls").GetValue(strC))
                 mControlPanel = Mid(mControlPanelCpl, mControlPanelCpl.LastIndexOfAny("\/".ToCharArray()) + 2)
-                mControlPanelCplDesc = FileVersionInfo.GetVersionInfo(mControlPanelCpl).FileDescription.ToString
+                mControlPanelCplDesc = FileVersionInfo.GetVersionInfo(mControlPanelCpl).FileDescription
                 mControlPanel = mControlPanel & "  --  " & mControlPanelCplDesc
                 CheckControl.Items.Add(mControlPanel, True)
             Next

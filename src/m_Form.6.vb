@@ -153,14 +153,11 @@ Partial Public Class m_Form
     ''' mSetMenuInternet, or that routine writes whatever the list happened to hold.
     ''' </summary>
     Private Sub mGetMenuInternet()
-        ' This needs Software\Policies\Microsoft to exist under the current user. If it is
-        ' missing, the first OpenSubKey returns Nothing and the chained call throws
-        ' NullReferenceException.
-        If CurrentUser.OpenSubKey("Software\Policies\Microsoft").OpenSubKey("Internet Explorer") Is Nothing Then
-            ' The parent is reopened writable because CreateSubKey fails on a key opened
-            ' read-only. Only the Internet Explorer key is created here. Its Restrictions and
-            ' Control Panel subkeys are not.
-            CurrentUser.OpenSubKey("Software\Policies\Microsoft", True).CreateSubKey("Internet Explorer")
+        ' Software\Policies\Microsoft\Internet Explorer is created with any missing parent, as a
+        ' fresh profile may lack Software\Policies\Microsoft. Its Restrictions and Control Panel
+        ' subkeys are not created here.
+        If CurrentUser.OpenSubKey("Software\Policies\Microsoft\Internet Explorer") Is Nothing Then
+            CurrentUser.CreateSubKey("Software\Policies\Microsoft\Internet Explorer")
         End If
 
         ' An item is checked only when Get_Value returns the text YES. Any other result, including

@@ -33,14 +33,16 @@ Public Class TabTests
         WithForm(Sub(f)
                      Tick(f.CheckDisk, 2, False)
                      Tick(f.CheckDisk, 4, False)
+                     Tick(f.CheckComputer, 2)
                      Tick(f.CheckComputer, 8)
                      f.BtnApply.PerformClick()
                  End Sub)
         Assert.Equal(4 + 16, Value(Registry.CurrentUser, Policies & "Explorer", "NoDrives"))
         Assert.Equal(4 + 16, Value(Registry.CurrentUser, Policies & "Explorer", "NoViewOnDrive"))
+        Assert.Equal(1, Value(Registry.CurrentUser, Explorer & "\HideMyComputerIcons", "{21EC2020-3AEA-1069-A2DD-08002b30309d}"))
         WithForm(Sub(f)
                      Assert.Equal({2, 4}, Enumerable.Range(0, 26).Where(Function(i) Not f.CheckDisk.GetItemChecked(i)))
-                     AllTicked(f.CheckComputer, 8)
+                     AllTicked(f.CheckComputer, 2, 8)
                  End Sub)
         Seed(Registry.CurrentUser, Policies & "Explorer", "NoDrives", 0)
     End Sub
@@ -92,17 +94,17 @@ Public Class TabTests
 
     <Fact>
     Public Sub ControlPanel()
-        ' Two applets, named by the user's MMCPL and the machine's Cpls, with "/" paths as Mono has them.
+        ' Two applets, named by the user's MMCPL and the machine's Cpls, with "/" paths as Mono has
+        ' them; the machine's has no file description.
         Dim folder As String = Path.Combine(Environment.GetEnvironmentVariable("HOME"), "applets")
         Directory.CreateDirectory(folder)
-        For Each name As String In {"mine.cpl", "shared.cpl"}
-            File.Copy(GetType(m_Form).Assembly.Location, Path.Combine(folder, name), True)
-        Next
+        File.Copy(GetType(m_Form).Assembly.Location, Path.Combine(folder, "mine.cpl"), True)
+        File.WriteAllText(Path.Combine(folder, "shared.cpl"), "")
         Seed(Registry.CurrentUser, "Control Panel\MMCPL", "mine", Path.Combine(folder, "mine.cpl"))
         Seed(Registry.LocalMachine, "SOFTWARE\Microsoft\Windows\CurrentVersion\Control Panel\Cpls", "shared", Path.Combine(folder, "shared.cpl"))
         Try
             WithForm(Sub(f)
-                         Assert.Equal({"mine.cpl  --  TweakUI", "shared.cpl  --  TweakUI"}, f.CheckControl.Items.Cast(Of String)().Skip(8))
+                         Assert.Equal({"mine.cpl  --  TweakUI", "shared.cpl  --  "}, f.CheckControl.Items.Cast(Of String)().Skip(8))
                          Tick(f.CheckControl, 0, False)
                          Tick(f.CheckControl, 8, False)
                          Tick(f.CheckSubControl, 1)
@@ -123,6 +125,8 @@ Public Class TabTests
 
     <Fact>
     Public Sub Internet()
+        ' A profile without Software\Policies\Microsoft.
+        Registry.CurrentUser.DeleteSubKeyTree("Software\Policies\Microsoft", False)
         WithForm(Sub(f)
                      For Each i As Integer In {6, 20, 22}
                          Tick(f.CheckInternetExplorer, i)
