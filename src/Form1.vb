@@ -48,11 +48,13 @@ Partial Public Class m_Form
         If Me.CheckClear.GetItemChecked(1) = True Then
             Dim mNameValue As String()
             ' All value names are read first and then deleted one by one, so the deletions do not
-            ' change the array being looped over.
-            mNameValue = Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\RunMRU").GetValueNames
-            For Each mValue1 As String In mNameValue
-                Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\RunMRU", True).DeleteValue(mValue1)
-            Next
+            ' change the array being looped over. A profile that never used the Run box has no key.
+            If Not Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\RunMRU") Is Nothing Then
+                mNameValue = Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\RunMRU").GetValueNames
+                For Each mValue1 As String In mNameValue
+                    Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\RunMRU", True).DeleteValue(mValue1)
+                Next
+            End If
         End If
 
         'Xóa Entries under Media Files trên Media player
@@ -78,10 +80,12 @@ Partial Public Class m_Form
             'GetValueName Hive Current_User, Subkey TypedURLs, return all ValueName from this Subkey
             Dim mNameKey As String()
             Dim mValueNameKey As String
-            mNameKey = Registry.CurrentUser.OpenSubKey(Me.KEY_URL).GetValueNames
-            For Each mValueNameKey In mNameKey
-                Registry.CurrentUser.OpenSubKey(Me.KEY_URL, True).DeleteValue(mValueNameKey)
-            Next
+            If Not Registry.CurrentUser.OpenSubKey(Me.KEY_URL) Is Nothing Then
+                mNameKey = Registry.CurrentUser.OpenSubKey(Me.KEY_URL).GetValueNames
+                For Each mValueNameKey In mNameKey
+                    Registry.CurrentUser.OpenSubKey(Me.KEY_URL, True).DeleteValue(mValueNameKey)
+                Next
+            End If
             mNameKey = Nothing
             mValueNameKey = Nothing
         End If
@@ -93,20 +97,19 @@ Partial Public Class m_Form
             '7. Xoa Cache
             Dim mValueFiles As String = Registry.CurrentUser.OpenSubKey(Me.KEY_SHELL).GetValue("Cache")
             Dim arrFiles() As String = Directory.GetFiles(mValueFiles)
-            ' The first file that cannot be deleted, for example one in use, ends the loop, and
-            ' later files are kept.
-            Try
-                For Each mCacheFile As String In arrFiles
+            ' A file that cannot be deleted, for example one in use, is kept and the loop goes on.
+            For Each mCacheFile As String In arrFiles
+                Try
                     File.Delete(mCacheFile)
-                Next
-            Catch ex As Exception
+                Catch ex As Exception
 
-            End Try
+                End Try
+            Next
         End If
 
         If Me.CheckClear.GetItemChecked(5) = True Then
             'Clear Background wallpaper combo
-            If Not Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Wallpaper").OpenSubKey("MRU") Is Nothing Then
+            If Not Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Wallpaper\MRU") Is Nothing Then
                 Dim mNameKey As String()
                 Dim mValueNameKey As String
                 mNameKey = Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Wallpaper\MRU").GetValueNames
@@ -120,7 +123,7 @@ Partial Public Class m_Form
 
         If Me.CheckClear.GetItemChecked(6) = True Then
             '10. Delete Entries on Last-Visited List
-            If Not Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\ComDlg32").OpenSubKey("LastVisitedMRU") Is Nothing Then
+            If Not Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\ComDlg32\LastVisitedMRU") Is Nothing Then
                 Dim mNameKey As String()
                 Dim mValueNameKey As String
 
@@ -131,14 +134,17 @@ Partial Public Class m_Form
                 mNameKey = Nothing
                 mValueNameKey = Nothing
             End If
-            If Not Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\ComDlg32").OpenSubKey("OpenSaveMRU") Is Nothing Then
+            If Not Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\ComDlg32\OpenSaveMRU") Is Nothing Then
                 Dim mNameKey As String()
                 Dim mValueNameKey As String
                 mNameKey = Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\ComDlg32\OpenSaveMRU").GetValueNames
                 For Each mValueNameKey In mNameKey
                     Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\ComDlg32\OpenSaveMRU", True).DeleteValue(mValueNameKey)
                 Next
-                Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\ComDlg32\OpenSaveMRU", True).GetSubKeyNames()
+                ' Each file type keeps its own history in a subkey of OpenSaveMRU.
+                For Each mValueNameKey In Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\ComDlg32\OpenSaveMRU", True).GetSubKeyNames()
+                    Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\ComDlg32\OpenSaveMRU", True).DeleteSubKeyTree(mValueNameKey)
+                Next
                 mNameKey = Nothing
                 mValueNameKey = Nothing
             End If
@@ -162,10 +168,14 @@ Partial Public Class m_Form
                 Dim mFile As String
                 Dim mPathTemp As String = Path.GetTempPath
                 ' Only files directly in the temp folder are removed; subfolders and their
-                ' contents are left. A failure ends the loop in the same way as the cache loop.
+                ' contents are left. A file that cannot be deleted is kept, as in the cache loop.
                 arrFile = Directory.GetFiles(mPathTemp)
                 For Each mFile In arrFile
-                    File.Delete(mFile)
+                    Try
+                        File.Delete(mFile)
+                    Catch ex As Exception
+
+                    End Try
                 Next
                 mPathTemp = Nothing
                 arrFile = Nothing

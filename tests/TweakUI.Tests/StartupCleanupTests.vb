@@ -127,6 +127,7 @@ Public Class StartupCleanupTests
             Sub()
                 Seed(Registry.CurrentUser, keys(4), "a", "notepad.exe")
                 Seed(Registry.CurrentUser, keys(5), "a", "letter.txt")
+                Seed(Registry.CurrentUser, keys(5) & "\txt", "a", "notes.txt")
             End Sub,
             Sub() Seed(Registry.CurrentUser, "Software\Microsoft\Windows\CurrentVersion\Applets\Regedit", "LastKey", "My Computer\HKEY_USERS"),
             Sub() File.WriteAllText(Path.Combine(Path.GetTempPath, "junk.tmp"), "")}
@@ -137,7 +138,7 @@ Public Class StartupCleanupTests
             Function() Registry.CurrentUser.OpenSubKey(keys(2)).ValueCount = 0,
             Function() Directory.GetFiles(cache).Length = 0 AndAlso 0.Equals(Value(Registry.CurrentUser, "Software\Microsoft\Windows\CurrentVersion\Internet Settings\Cache", "Persistent")),
             Function() Registry.CurrentUser.OpenSubKey(keys(3)).ValueCount = 0,
-            Function() Registry.CurrentUser.OpenSubKey(keys(4)).ValueCount + Registry.CurrentUser.OpenSubKey(keys(5)).ValueCount = 0,
+            Function() Registry.CurrentUser.OpenSubKey(keys(4)).ValueCount + Registry.CurrentUser.OpenSubKey(keys(5)).ValueCount + Registry.CurrentUser.OpenSubKey(keys(5)).SubKeyCount = 0,
             Function() "My Computer".Equals(Value(Registry.CurrentUser, "Software\Microsoft\Windows\CurrentVersion\Applets\Regedit", "LastKey")),
             Function() Directory.GetFiles(Path.GetTempPath).Length = 0}
         For Each act As Action In lay
@@ -164,17 +165,49 @@ Public Class StartupCleanupTests
     End Sub
 
     <Fact>
-    Public Sub MediaPlayerAndWallpaperCleanersPassOverMissingKeys()
-        Registry.CurrentUser.DeleteSubKeyTree("Software\Microsoft\MediaPlayer", False)
-        Registry.CurrentUser.DeleteSubKeyTree(ExplorerKey & "Wallpaper\MRU", False)
+    Public Sub HistoryCleanersPassOverMissingKeys()
+        For Each key As String In {ExplorerKey & "RunMRU", "Software\Microsoft\MediaPlayer", "Software\Microsoft\Internet Explorer\TypedURLs", ExplorerKey & "Wallpaper", ExplorerKey & "ComDlg32"}
+            Registry.CurrentUser.DeleteSubKeyTree(key, False)
+        Next
         WithForm(Sub(f)
                      f.MainTab.SelectedTab = f.TabCleanup
-                     Tick(f.CheckClear, 2)
-                     Tick(f.CheckClear, 5)
+                     For Each i As Integer In {1, 2, 3, 5, 6}
+                         Tick(f.CheckClear, i)
+                     Next
                      Answer("OK")
                      f.BtnClean.PerformClick()
                  End Sub)
         Assert.Equal("Tác vụ dọn dẹp đã thực hiện thành công", LastText)
+    End Sub
+
+    <Fact>
+    Public Sub CacheAndTempCleanersGoPastAFileTheyCannotDelete()
+        Dim folders As String() = {CStr(Value(Registry.CurrentUser, Shell, "Cache")).Replace("\", "/"), Path.GetTempPath.TrimEnd("/"c)}
+        ' An immutable file stands for a file in use: deleting it throws.
+        Dim stuck As String() = folders.Select(Function(folder) folder & "/stuck.tmp").ToArray
+        Dim chattr As Action(Of String, String) = Sub(flag, name) Process.Start("chattr", flag & " """ & name & """").WaitForExit()
+        For Each folder As String In folders
+            For i As Integer = 0 To 7
+                File.WriteAllText(folder & "/file" & i & ".tmp", "")
+            Next
+            File.WriteAllText(folder & "/stuck.tmp", "")
+            chattr("+i", folder & "/stuck.tmp")
+        Next
+        Try
+            WithForm(Sub(f)
+                         f.MainTab.SelectedTab = f.TabCleanup
+                         Tick(f.CheckClear, 4)
+                         Tick(f.CheckClear, 8)
+                         Answer("OK")
+                         f.BtnClean.PerformClick()
+                     End Sub)
+            Assert.Equal(stuck, folders.SelectMany(Function(folder) Directory.GetFiles(folder)))
+        Finally
+            For Each name As String In stuck
+                chattr("-i", name)
+                File.Delete(name)
+            Next
+        End Try
     End Sub
 
     <Fact>
