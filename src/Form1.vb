@@ -433,11 +433,11 @@ Partial Public Class m_Form
         Dim mFileName As String
 
         Open_File.Filter = "Application|*.exe"
-        Open_File.ShowDialog()
-        mFullPath = Open_File.FileName
+        mFullPath = If(Open_File.ShowDialog() = DialogResult.OK, Open_File.FileName, "")
 
         Try
-            ' A cancelled dialog leaves an empty FileName, which the length test rejects.
+            ' A cancelled dialog gives an empty path, which the length test rejects; its FileName
+            ' still holds the file picked before.
             If Not mFullPath Is Nothing And mFullPath.Length > 1 Then
                 ' The Run value is named after the file without its 4-character ".exe". For
                 ' example, "C:\Tools\App.exe" gives "App", and so does "/tools/App.exe".

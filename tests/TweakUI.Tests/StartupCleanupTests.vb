@@ -72,23 +72,23 @@ Public Class StartupCleanupTests
     <Fact>
     Public Sub AddNewAddsARunValueNamedAfterThePickedProgramAndCancelAddsNothing()
         Dim program As String = Path.Combine(Environment.GetEnvironmentVariable("HOME"), "programs", "Tool.exe")
+        Dim entry As String = "Tool  :   " & program & "  --  Current User."
         Directory.CreateDirectory(Path.GetDirectoryName(program))
         File.WriteAllText(program, "")
         WithForm(Sub(f)
                      f.MainTab.SelectedTab = f.TabStartUp
                      Answer("Open", program)
                      f.BtnNew.PerformClick()
-                     Assert.Contains("Tool  :   " & program & "  --  Current User.", f.CheckStartup.Items.Cast(Of String))
-                 End Sub)
-        Assert.Equal(program, Value(Registry.CurrentUser, RunKey, "Tool"))
-        Clear(Registry.CurrentUser, RunKey, "Tool")
-        Dim before As String = Snapshot()
-        WithForm(Sub(f)
-                     f.MainTab.SelectedTab = f.TabStartUp
+                     Assert.Contains(entry, f.CheckStartup.Items.Cast(Of String))
+                     Assert.Equal(program, Value(Registry.CurrentUser, RunKey, "Tool"))
+                     ' Deleted again, then a cancelled pick adds nothing, not the program picked before.
+                     TickEntry(f, entry)
+                     f.BtnDelStartup.PerformClick()
+                     Dim before As String = Snapshot()
                      Answer("Cancel")
                      f.BtnNew.PerformClick()
+                     Assert.Equal(before, Snapshot())
                  End Sub)
-        Assert.Equal(before, Snapshot())
     End Sub
 
     <Fact>
