@@ -1,6 +1,7 @@
 Partial Class m_Form
     Inherits System.Windows.Forms.Form
 
+#Region " Código generado por el Diseñador de Windows Forms "
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.  
     'Do not modify it using the code editor.
@@ -978,5 +979,6 @@ Partial Class m_Form
         Me.ResumeLayout(False)
 
     End Sub
+#End Region
 
 End Class
