@@ -8,7 +8,7 @@ Partial Public Class m_Form
     Inherits System.Windows.Forms.Form
 #Region "Khai bao bien KEY"
     Private Const KEY_CONTROL As String = "Control Panel\don't load"
-    Private Const KEY_UNISTALL As String = "Software\Microsoft\Windows\CurrentVersion\Policies\Uninstall"
+    Private Const KEY_UNINSTALL As String = "Software\Microsoft\Windows\CurrentVersion\Policies\Uninstall"
     Private Const KEY_DESKXP As String = "Software\Microsoft\Windows\CurrentVersion\Explorer\HideDesktopIcons\NewStartPanel"
     Private Const KEY_DESKCLASSIC As String = "Software\Microsoft\Windows\CurrentVersion\Explorer\HideDesktopIcons\ClassicStartMenu"
     ''' <summary>
@@ -118,9 +118,9 @@ Partial Public Class m_Form
         Dim aCpl() As String
         Dim mCplDesc As String
 
-        Dim aRes As String = System.Environment.SystemDirectory.ToString
+        Dim mSystemDir As String = System.Environment.SystemDirectory.ToString
         ' Mono has no system folder (SystemDirectory is ""), so its applets are skipped there.
-        aCpl = If(aRes = "", New String() {}, System.IO.Directory.GetFiles(aRes, "*.cpl"))
+        aCpl = If(mSystemDir = "", New String() {}, System.IO.Directory.GetFiles(mSystemDir, "*.cpl"))
         For Each strA As String In aCpl
             ' Mid is 1-based and LastIndexOf is 0-based, so +2 starts just past the last
             ' backslash. For "C:\W\x.cpl", LastIndexOf gives 4 and Mid from 6 gives "x.cpl".
@@ -150,7 +150,7 @@ Partial Public Class m_Form
 
         Dim cControlPanel() As String
         Dim mControlPanel As String
-        Dim mControlPanelDesc As String
+        Dim mControlPanelName As String
         Dim mControlPanelCpl As String
         Dim mControlPanelCplDesc As String
         ' Entries from this key are appended after those from MMCPL, so item indexes depend on the
@@ -167,13 +167,13 @@ Partial Public Class m_Form
         End If
 
         Dim intI As Byte
-        For intI = 8 To CHECKCONTROL.Items.Count - 1
-            mControlPanelDesc = CheckControl.Items.Item(intI)
+        For intI = 8 To CheckControl.Items.Count - 1
+            mControlPanelName = CheckControl.Items.Item(intI)
             ' Strips the "  --  description" suffix that the add loops append, leaving the name
             ' used as the value name under KEY_CONTROL. For "abc.cpl  --  Some Text",
             ' LastIndexOf("--") is 9, so Mid(s, 1, 7) gives "abc.cpl".
-            mControlPanelDesc = Mid(mControlPanelDesc, 1, mControlPanelDesc.LastIndexOf("--") - 2)
-            If hKey.Get_Value(1, KEY_CONTROL, mControlPanelDesc).ToString.ToUpper = "NO" Then
+            mControlPanelName = Mid(mControlPanelName, 1, mControlPanelName.LastIndexOf("--") - 2)
+            If hKey.Get_Value(1, KEY_CONTROL, mControlPanelName).ToString.ToUpper = "NO" Then
                 CheckControl.SetItemChecked(intI, False)
             End If
         Next
@@ -224,7 +224,7 @@ Partial Public Class m_Form
         Dim intI As Byte
         ' Items from index 8 onward are the applets appended by GetControl. Indexes 0 to 7 are the
         ' fixed entries handled one by one above.
-        For intI = 8 To CHECKCONTROL.Items.Count - 1
+        For intI = 8 To CheckControl.Items.Count - 1
             If CheckControl.GetItemChecked(intI) Then
                 Dim strControlPanel As String
                 strControlPanel = CheckControl.Items.Item(intI)
@@ -250,14 +250,14 @@ Partial Public Class m_Form
     End Sub
     Private Sub mGetSubControl()
         ' An item is ticked when Get_Value returns "YES", the same polarity that mSetSubControl
-        ' writes. Indexes 0 to 6 use KEY_UNISTALL and 7 to 11 use KEY_SYSTEM.
-        CheckSubControl.SetItemChecked(0, (hKey.Get_Value(1, KEY_UNISTALL, "NoAddRemovePrograms") = "YES"))
-        CheckSubControl.SetItemChecked(1, (hKey.Get_Value(1, KEY_UNISTALL, "NoRemovePage") = "YES"))
-        CheckSubControl.SetItemChecked(2, (hKey.Get_Value(1, KEY_UNISTALL, "NoAddFromCDorFloppy") = "YES"))
-        CheckSubControl.SetItemChecked(3, (hKey.Get_Value(1, KEY_UNISTALL, "NoAddFromInternet") = "YES"))
-        CheckSubControl.SetItemChecked(4, (hKey.Get_Value(1, KEY_UNISTALL, "NoAddFromNetwork") = "YES"))
-        CheckSubControl.SetItemChecked(5, (hKey.Get_Value(1, KEY_UNISTALL, "NoAddPage") = "YES"))
-        CheckSubControl.SetItemChecked(6, (hKey.Get_Value(1, KEY_UNISTALL, "NoWindowsSetupPage") = "YES"))
+        ' writes. Indexes 0 to 6 use KEY_UNINSTALL and 7 to 11 use KEY_SYSTEM.
+        CheckSubControl.SetItemChecked(0, (hKey.Get_Value(1, KEY_UNINSTALL, "NoAddRemovePrograms") = "YES"))
+        CheckSubControl.SetItemChecked(1, (hKey.Get_Value(1, KEY_UNINSTALL, "NoRemovePage") = "YES"))
+        CheckSubControl.SetItemChecked(2, (hKey.Get_Value(1, KEY_UNINSTALL, "NoAddFromCDorFloppy") = "YES"))
+        CheckSubControl.SetItemChecked(3, (hKey.Get_Value(1, KEY_UNINSTALL, "NoAddFromInternet") = "YES"))
+        CheckSubControl.SetItemChecked(4, (hKey.Get_Value(1, KEY_UNINSTALL, "NoAddFromNetwork") = "YES"))
+        CheckSubControl.SetItemChecked(5, (hKey.Get_Value(1, KEY_UNINSTALL, "NoAddPage") = "YES"))
+        CheckSubControl.SetItemChecked(6, (hKey.Get_Value(1, KEY_UNINSTALL, "NoWindowsSetupPage") = "YES"))
         CheckSubControl.SetItemChecked(7, (hKey.Get_Value(1, KEY_SYSTEM, "NoDispAppearancePage") = "YES"))
         CheckSubControl.SetItemChecked(8, (hKey.Get_Value(1, KEY_SYSTEM, "NoThemesTab") = "YES"))
         CheckSubControl.SetItemChecked(9, (hKey.Get_Value(1, KEY_SYSTEM, "NoDispSettingsPage") = "YES"))
@@ -268,39 +268,39 @@ Partial Public Class m_Form
         ' Indexes must match mGetSubControl item for item. A ticked item writes 1 and an unticked
         ' one deletes the value.
         If CheckSubControl.GetItemChecked(0) Then
-            hKey.Set_NumValue(1, KEY_UNISTALL, "NoAddRemovePrograms", 1)
+            hKey.Set_NumValue(1, KEY_UNINSTALL, "NoAddRemovePrograms", 1)
         Else
-            hKey.Delete_Value(1, KEY_UNISTALL, "NoAddRemovePrograms")
+            hKey.Delete_Value(1, KEY_UNINSTALL, "NoAddRemovePrograms")
         End If
         If CheckSubControl.GetItemChecked(1) Then
-            hKey.Set_NumValue(1, KEY_UNISTALL, "NoRemovePage", 1)
+            hKey.Set_NumValue(1, KEY_UNINSTALL, "NoRemovePage", 1)
         Else
-            hKey.Delete_Value(1, KEY_UNISTALL, "NoRemovePage")
+            hKey.Delete_Value(1, KEY_UNINSTALL, "NoRemovePage")
         End If
         If CheckSubControl.GetItemChecked(2) Then
-            hKey.Set_NumValue(1, KEY_UNISTALL, "NoAddFromCDorFloppy", 1)
+            hKey.Set_NumValue(1, KEY_UNINSTALL, "NoAddFromCDorFloppy", 1)
         Else
-            hKey.Delete_Value(1, KEY_UNISTALL, "NoAddFromCDorFloppy")
+            hKey.Delete_Value(1, KEY_UNINSTALL, "NoAddFromCDorFloppy")
         End If
         If CheckSubControl.GetItemChecked(3) Then
-            hKey.Set_NumValue(1, KEY_UNISTALL, "NoAddFromInternet", 1)
+            hKey.Set_NumValue(1, KEY_UNINSTALL, "NoAddFromInternet", 1)
         Else
-            hKey.Delete_Value(1, KEY_UNISTALL, "NoAddFromInternet")
+            hKey.Delete_Value(1, KEY_UNINSTALL, "NoAddFromInternet")
         End If
         If CheckSubControl.GetItemChecked(4) Then
-            hKey.Set_NumValue(1, KEY_UNISTALL, "NoAddFromNetwork", 1)
+            hKey.Set_NumValue(1, KEY_UNINSTALL, "NoAddFromNetwork", 1)
         Else
-            hKey.Delete_Value(1, KEY_UNISTALL, "NoAddFromNetwork")
+            hKey.Delete_Value(1, KEY_UNINSTALL, "NoAddFromNetwork")
         End If
         If CheckSubControl.GetItemChecked(5) Then
-            hKey.Set_NumValue(1, KEY_UNISTALL, "NoAddPage", 1)
+            hKey.Set_NumValue(1, KEY_UNINSTALL, "NoAddPage", 1)
         Else
-            hKey.Delete_Value(1, KEY_UNISTALL, "NoAddPage")
+            hKey.Delete_Value(1, KEY_UNINSTALL, "NoAddPage")
         End If
         If CheckSubControl.GetItemChecked(6) Then
-            hKey.Set_NumValue(1, KEY_UNISTALL, "NoWindowsSetupPage", 1)
+            hKey.Set_NumValue(1, KEY_UNINSTALL, "NoWindowsSetupPage", 1)
         Else
-            hKey.Delete_Value(1, KEY_UNISTALL, "NoWindowsSetupPage")
+            hKey.Delete_Value(1, KEY_UNINSTALL, "NoWindowsSetupPage")
         End If
         If CheckSubControl.GetItemChecked(7) Then
             hKey.Set_NumValue(1, KEY_SYSTEM, "NoDispAppearancePage", 1)

@@ -150,9 +150,9 @@ Partial Public Class m_Form
     Private Sub mGetDiskDrives() ' doc cac o dia dang duoc hien
         Dim i As Integer = 0
         Dim Temp As Integer
-        Dim Sum As String
+        Dim HiddenLabels As String
         Dim j As Integer
-        Dim I_Chisotruoc As Integer
+        Dim DriveMask As Integer
         Dim k As Byte
 
         ' Every drive starts checked, and the decode below only unchecks the hidden ones.
@@ -160,31 +160,31 @@ Partial Public Class m_Form
             CheckDisk.SetItemChecked(k, True) ' match checkbox
         Next
         'noi dung
-        I_Chisotruoc = 0
+        DriveMask = 0
         ' GetValue gives Nothing for a missing value or key and IsNumeric(Nothing) is False, so with
         ' no NoDrives value the mask stays 0 and every drive remains checked.
-        If IsNumeric(Microsoft.Win32.Registry.CurrentUser.OpenSubKey(KEY_EXPLORER)?.GetValue("NoDrives")) Then I_Chisotruoc = CInt(Microsoft.Win32.Registry.CurrentUser.OpenSubKey(KEY_EXPLORER).GetValue("NoDrives"))
+        If IsNumeric(Microsoft.Win32.Registry.CurrentUser.OpenSubKey(KEY_EXPLORER)?.GetValue("NoDrives")) Then DriveMask = CInt(Microsoft.Win32.Registry.CurrentUser.OpenSubKey(KEY_EXPLORER).GetValue("NoDrives"))
 
-        Sum = ""
+        HiddenLabels = ""
         j = 0
         ' Greedy decode of the NoDrives mask. Each pass finds the first AR_NUM entry above the
         ' remainder, subtracts the entry before it and appends that entry's label. With AR_NUM as
         ' 1, 2, 4, 8, … a value of 5 gives label 2 and then label 0. AR_NUM must be ascending with
         ' 27 entries, and AR_NUM(0) must be no greater than the smallest positive remainder, or j
         ' - 1 becomes -1.
-        Do While I_Chisotruoc > 0
+        Do While DriveMask > 0
             ' &H3FFFFFF is 67108863, the low 26 bits all set. This value and anything above it
             ' mark every one of the first 26 labels as hidden.
-            If I_Chisotruoc >= &H3FFFFFF Then
+            If DriveMask >= &H3FFFFFF Then
                 For Temp = 0 To 25
-                    Sum &= AR_DISKLABEL(Temp)
+                    HiddenLabels &= AR_DISKLABEL(Temp)
                 Next
                 Exit Do
             End If
             For j = 0 To 26
-                If I_Chisotruoc < AR_NUM(j) Then
-                    I_Chisotruoc = I_Chisotruoc - AR_NUM(j - 1)
-                    Sum &= AR_DISKLABEL(j - 1)
+                If DriveMask < AR_NUM(j) Then
+                    DriveMask = DriveMask - AR_NUM(j - 1)
+                    HiddenLabels &= AR_DISKLABEL(j - 1)
                     Exit For
                 End If
             Next
@@ -193,25 +193,25 @@ Partial Public Class m_Form
             ' An item is unchecked when its text occurs anywhere in the joined labels, compared
             ' case-sensitively. So each CheckDisk item text must equal its AR_DISKLABEL entry, and
             ' no label may appear inside a join of other labels.
-            If InStr(Sum, CStr(CheckDisk.Items(Temp)), CompareMethod.Binary) > 0 Then
+            If InStr(HiddenLabels, CStr(CheckDisk.Items(Temp)), CompareMethod.Binary) > 0 Then
                 CheckDisk.SetItemChecked(Temp, False)
             End If
         Next
-        I_Chisotruoc = 0
-        Sum = Nothing
+        DriveMask = 0
+        HiddenLabels = Nothing
     End Sub
     Private Sub mSetDiskDrives() 'Chon 1 hay nhiu o dia full
-        Dim I_Chisotruoc As Integer
+        Dim DriveMask As Integer
         Dim i As Integer
-        I_Chisotruoc = 0
+        DriveMask = 0
         ' A checked drive stays visible and each unchecked item i adds AR_NUM(i), so CheckDisk
         ' item order must match AR_NUM. With AR_NUM as 1, 2, 4, … unchecking items 0 and 2 writes
         ' 5. All checked writes 0 rather than deleting NoDrives.
         For i = 0 To CheckDisk.Items.Count - 1
-            If CheckDisk.GetItemChecked(i) = False Then I_Chisotruoc = I_Chisotruoc + AR_NUM(i)
+            If CheckDisk.GetItemChecked(i) = False Then DriveMask = DriveMask + AR_NUM(i)
         Next
-        hKey.Set_NumValue(1, KEY_EXPLORER, "NoDrives", I_Chisotruoc)
-        I_Chisotruoc = 0
+        hKey.Set_NumValue(1, KEY_EXPLORER, "NoDrives", DriveMask)
+        DriveMask = 0
     End Sub
     '
     Private Sub mGetMyComputer() 'hien icon
@@ -271,16 +271,16 @@ Partial Public Class m_Form
             hKey.Delete_Value(1, KEY_EXPLORER, "NoPropertiesMyComputer")
         End If
         If CheckComputer.GetItemChecked(8) = True Then 'Disable drives
-            Dim I_Chisotruoc As Integer
+            Dim DriveMask As Integer
             Dim i As Integer
-            I_Chisotruoc = 0
+            DriveMask = 0
             ' NoViewOnDrive takes its mask from the drive list, not from this list, so it blocks
             ' exactly the drives left unchecked there, the same set NoDrives hides.
             For i = 0 To CheckDisk.Items.Count - 1
-                If CheckDisk.GetItemChecked(i) = False Then I_Chisotruoc = I_Chisotruoc + AR_NUM(i)
+                If CheckDisk.GetItemChecked(i) = False Then DriveMask = DriveMask + AR_NUM(i)
             Next
-            hKey.Set_NumValue(1, KEY_EXPLORER, "NoViewOnDrive", I_Chisotruoc)
-            I_Chisotruoc = 0
+            hKey.Set_NumValue(1, KEY_EXPLORER, "NoViewOnDrive", DriveMask)
+            DriveMask = 0
         Else
             hKey.Delete_Value(1, KEY_EXPLORER, "NoViewOnDrive")
         End If

@@ -290,8 +290,8 @@ Partial Public Class m_Form
             ' Byte.
             Dim i As Byte
             Dim tmpValue, tmpText, setState As String
-            Dim tmpValueforder As String
-            Dim tmpPatchOfStartup As String
+            Dim tmpValueFolder As String
+            Dim tmpPathOfStartup As String
 
             For i = 0 To Me.CheckStartup.Items.Count - 1
                 If Me.CheckStartup.GetItemChecked(i) = True Then
@@ -315,16 +315,16 @@ Partial Public Class m_Form
                     ElseIf tmpText.IndexOf("Startup menu") >= 0 Then
                         ' Shortcut items store only the name, so the folder is looked up again and
                         ' ".lnk" is added back.
-                        tmpPatchOfStartup = Registry.CurrentUser.OpenSubKey(Me.KEY_SHELL).GetValue("Startup")
+                        tmpPathOfStartup = Registry.CurrentUser.OpenSubKey(Me.KEY_SHELL).GetValue("Startup")
                         If tmpText.IndexOf("All Users") >= 0 Then
-                            tmpValueforder = Mid(tmpPatchOfStartup, 1, tmpPatchOfStartup.LastIndexOf("Settings\") + 9)
-                            tmpValueforder = tmpValueforder & "All Users\Start Menu\Programs\Startup"
-                            If File.Exists(tmpValueforder & "\" & tmpValue & ".lnk") Then
-                                File.Delete(tmpValueforder & "\" & tmpValue & ".lnk")
+                            tmpValueFolder = Mid(tmpPathOfStartup, 1, tmpPathOfStartup.LastIndexOf("Settings\") + 9)
+                            tmpValueFolder = tmpValueFolder & "All Users\Start Menu\Programs\Startup"
+                            If File.Exists(tmpValueFolder & "\" & tmpValue & ".lnk") Then
+                                File.Delete(tmpValueFolder & "\" & tmpValue & ".lnk")
                             End If
                         Else
-                            If File.Exists(tmpPatchOfStartup & "\" & tmpValue & ".lnk") Then
-                                File.Delete(tmpPatchOfStartup & "\" & tmpValue & ".lnk")
+                            If File.Exists(tmpPathOfStartup & "\" & tmpValue & ".lnk") Then
+                                File.Delete(tmpPathOfStartup & "\" & tmpValue & ".lnk")
                             End If
                         End If
                     Else
@@ -535,10 +535,10 @@ End Class
 Public Module mainmodule
     <STAThread()>
     Public Sub Main()
-        Dim curThread As Process = Process.GetCurrentProcess
+        Dim curProcess As Process = Process.GetCurrentProcess
         ' The current process is counted too, so a length above 1 means another process with the
         ' same name is running.
-        Dim arr As Process() = Process.GetProcessesByName(curThread.ProcessName)
+        Dim arr As Process() = Process.GetProcessesByName(curProcess.ProcessName)
         If arr.Length > 1 Then
             MsgBox("Chỉ cho phép chạy một bản duy nhất!", MsgBoxStyle.Exclamation, "Thông báo!")
         Else

@@ -26,7 +26,7 @@ Partial Class m_Form
         Me.CheckLogon = New System.Windows.Forms.CheckedListBox
         Me.GroupLogonA = New System.Windows.Forms.GroupBox
         Me.txtLogon = New System.Windows.Forms.TextBox
-        Me.TabCotrol = New System.Windows.Forms.TabPage
+        Me.TabControlPanel = New System.Windows.Forms.TabPage
         Me.GroupComponents = New System.Windows.Forms.GroupBox
         Me.CheckSubControl = New System.Windows.Forms.CheckedListBox
         Me.GroupControl = New System.Windows.Forms.GroupBox
@@ -90,7 +90,7 @@ Partial Class m_Form
         Me.TabLogon.SuspendLayout()
         Me.GroupLogonB.SuspendLayout()
         Me.GroupLogonA.SuspendLayout()
-        Me.TabCotrol.SuspendLayout()
+        Me.TabControlPanel.SuspendLayout()
         Me.GroupComponents.SuspendLayout()
         Me.GroupControl.SuspendLayout()
         Me.TabInternet.SuspendLayout()
@@ -120,7 +120,7 @@ Partial Class m_Form
         Me.MainTab.Controls.Add(Me.TabMyComputer)
         Me.MainTab.Controls.Add(Me.TabExplorer)
         Me.MainTab.Controls.Add(Me.TabLogon)
-        Me.MainTab.Controls.Add(Me.TabCotrol)
+        Me.MainTab.Controls.Add(Me.TabControlPanel)
         Me.MainTab.Controls.Add(Me.TabInternet)
         Me.MainTab.Controls.Add(Me.TabCleanup)
         Me.MainTab.Controls.Add(Me.TabHelp)
@@ -323,16 +323,16 @@ Partial Class m_Form
         Me.Tip.SetToolTip(Me.txtLogon, "Nội dung sẽ hiển thị trong cửa sổ Log On của bạn. Sẵn sàng hiển thị tiếng Việt Un" & _
                 "icode.")
         '
-        'TabCotrol
+        'TabControlPanel
         '
-        Me.TabCotrol.Controls.Add(Me.GroupComponents)
-        Me.TabCotrol.Controls.Add(Me.GroupControl)
-        Me.TabCotrol.ImageIndex = 0
-        Me.TabCotrol.Location = New System.Drawing.Point(4, 61)
-        Me.TabCotrol.Name = "TabCotrol"
-        Me.TabCotrol.Size = New System.Drawing.Size(402, 383)
-        Me.TabCotrol.TabIndex = 7
-        Me.TabCotrol.Text = "Control Panel"
+        Me.TabControlPanel.Controls.Add(Me.GroupComponents)
+        Me.TabControlPanel.Controls.Add(Me.GroupControl)
+        Me.TabControlPanel.ImageIndex = 0
+        Me.TabControlPanel.Location = New System.Drawing.Point(4, 61)
+        Me.TabControlPanel.Name = "TabControlPanel"
+        Me.TabControlPanel.Size = New System.Drawing.Size(402, 383)
+        Me.TabControlPanel.TabIndex = 7
+        Me.TabControlPanel.Text = "Control Panel"
         '
         'GroupComponents
         '
@@ -954,7 +954,7 @@ Partial Class m_Form
         Me.TabLogon.ResumeLayout(False)
         Me.GroupLogonB.ResumeLayout(False)
         Me.GroupLogonA.ResumeLayout(False)
-        Me.TabCotrol.ResumeLayout(False)
+        Me.TabControlPanel.ResumeLayout(False)
         Me.GroupComponents.ResumeLayout(False)
         Me.GroupControl.ResumeLayout(False)
         Me.TabInternet.ResumeLayout(False)

@@ -57,7 +57,7 @@ Partial Public Class m_Form
     Friend WithEvents TabCleanup As System.Windows.Forms.TabPage
     Friend WithEvents TabGeneral As System.Windows.Forms.TabPage
     Friend WithEvents TabLogon As System.Windows.Forms.TabPage
-    Friend WithEvents TabCotrol As System.Windows.Forms.TabPage
+    Friend WithEvents TabControlPanel As System.Windows.Forms.TabPage
     Friend WithEvents GroupLogonA As System.Windows.Forms.GroupBox
     Friend WithEvents CheckLogon As System.Windows.Forms.CheckedListBox
     Friend WithEvents GroupDesktopA As System.Windows.Forms.GroupBox
