@@ -7,14 +7,14 @@ Public Class RegistryVN
         ' Splits at the last backslash: "Software\A\B" gives parent "Software\A" and child "B".
         ' With no backslash, both functions return the whole string.
         If stKey.IndexOf("\") > 0 Then
-            Return stKey.Substring(0, stKey.LastIndexOf("\")).ToString()
+            Return stKey.Substring(0, stKey.LastIndexOf("\"))
         Else
             Return stKey
         End If
     End Function
     Function Get_ChildKey(ByVal stkey As String) As String
         If stkey.IndexOf("\") > 0 Then
-            Return stkey.Substring(stkey.LastIndexOf("\") + 1).ToString()
+            Return stkey.Substring(stkey.LastIndexOf("\") + 1)
         Else
             Return stkey
         End If
@@ -48,7 +48,6 @@ Public Class RegistryVN
     Function Get_Value(ByVal nSyskey As Integer, ByVal stKey As String, ByVal stValue As String) As String
         Dim Sys_Key As RegistryKey
         Dim value2Bool As Object
-        Dim count As Integer
         Dim stRe As String
         stRe = ""
 
@@ -122,7 +121,6 @@ Public Class RegistryVN
         End Try
 
         value2Bool = Nothing
-        count = Nothing
         stRe = Nothing
         Sys_Key.Close()
         ' Reached only after a failed read, which reads as a missing value.

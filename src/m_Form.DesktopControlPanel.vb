@@ -118,7 +118,7 @@ Partial Public Class m_Form
         Dim aCpl() As String
         Dim mCplDesc As String
 
-        Dim mSystemDir As String = System.Environment.SystemDirectory.ToString
+        Dim mSystemDir As String = System.Environment.SystemDirectory
         ' Mono has no system folder (SystemDirectory is ""), so its applets are skipped there.
         aCpl = If(mSystemDir = "", New String() {}, System.IO.Directory.GetFiles(mSystemDir, "*.cpl"))
         For Each strA As String In aCpl
@@ -173,7 +173,7 @@ Partial Public Class m_Form
             ' used as the value name under KEY_CONTROL. For "abc.cpl  --  Some Text",
             ' LastIndexOf("--") is 9, so Mid(s, 1, 7) gives "abc.cpl".
             mControlPanelName = Mid(mControlPanelName, 1, mControlPanelName.LastIndexOf("--") - 2)
-            If hKey.Get_Value(1, KEY_CONTROL, mControlPanelName).ToString.ToUpper = "NO" Then
+            If hKey.Get_Value(1, KEY_CONTROL, mControlPanelName).ToUpper = "NO" Then
                 CheckControl.SetItemChecked(intI, False)
             End If
         Next
@@ -233,8 +233,8 @@ Partial Public Class m_Form
                 strControlPanel = Mid(strControlPanel, 1, strControlPanel.LastIndexOf("--") - 2)
                 ' RegistryKey.DeleteValue(name) throws when the value does not exist, so the value
                 ' is deleted only after GetValue finds it.
-                If Registry.CurrentUser.OpenSubKey((KEY_CONTROL)).GetValue(strControlPanel) IsNot Nothing Then
-                    Registry.CurrentUser.OpenSubKey((KEY_CONTROL), True).DeleteValue(strControlPanel)
+                If Registry.CurrentUser.OpenSubKey(KEY_CONTROL).GetValue(strControlPanel) IsNot Nothing Then
+                    Registry.CurrentUser.OpenSubKey(KEY_CONTROL, True).DeleteValue(strControlPanel)
                 End If
                 strControlPanel = Nothing
             Else

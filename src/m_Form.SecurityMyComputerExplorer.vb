@@ -148,7 +148,6 @@ Partial Public Class m_Form
         End If
     End Sub
     Private Sub mGetDiskDrives() ' doc cac o dia dang duoc hien
-        Dim i As Integer = 0
         Dim Temp As Integer
         Dim HiddenLabels As String
         Dim j As Integer
@@ -156,7 +155,7 @@ Partial Public Class m_Form
         Dim k As Byte
 
         ' Every drive starts checked, and the decode below only unchecks the hidden ones.
-        For k = i To CheckDisk.Items.Count - 1
+        For k = 0 To CheckDisk.Items.Count - 1
             CheckDisk.SetItemChecked(k, True) ' match checkbox
         Next
         'noi dung

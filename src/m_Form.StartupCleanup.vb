@@ -208,9 +208,8 @@ Partial Public Class m_Form
         Dim mStartupValue, mSCurrentValue As String
         Dim mFilePaths As String()
         Dim mFilePath, mFileName As String
-        Dim arrVal As String
         Dim mRunValue As String
-        Dim strNameStartup, strValueStartup As String
+        Dim strValueStartup As String
         mSCurrentValue = Registry.CurrentUser.OpenSubKey(Me.KEY_SHELL).GetValue("Startup")
 
         If Not mSCurrentValue Is Nothing Then
@@ -254,28 +253,24 @@ Partial Public Class m_Form
         ' shortcuts, All Users shortcuts, user Run, then machine Run.
         Array.Sort(arrNameVal)
         For Each nameValue As String In arrNameVal
-            arrVal = nameValue
-            mRunValue = Registry.CurrentUser.OpenSubKey(Me.KEY_RUN).GetValue(arrVal)
+            mRunValue = Registry.CurrentUser.OpenSubKey(Me.KEY_RUN).GetValue(nameValue)
             ' This text format is parsed back by mDelRun, so the "  :  " and "  --  " separators
             ' and the trailing tags must stay in step with that parser.
-            Me.CheckStartup.Items.Add(arrVal & "  :   " & mRunValue.ToString & "  --  " & "Current User.")
+            Me.CheckStartup.Items.Add(nameValue & "  :   " & mRunValue & "  --  " & "Current User.")
             mRunValue = Nothing
         Next
 
         arrNameVal = Nothing
-        arrVal = Nothing
         mRunValue = Nothing
 
         Dim arrNameVal2() As String = Registry.LocalMachine.OpenSubKey(Me.KEY_RUN).GetValueNames
         Array.Sort(arrNameVal2)
         For Each nameValue As String In arrNameVal2
-            strNameStartup = nameValue
-            strValueStartup = Registry.LocalMachine.OpenSubKey(Me.KEY_RUN).GetValue(strNameStartup)
-            Me.CheckStartup.Items.Add(strNameStartup & "  :  " & strValueStartup.ToString & "  --  " & "System.")
+            strValueStartup = Registry.LocalMachine.OpenSubKey(Me.KEY_RUN).GetValue(nameValue)
+            Me.CheckStartup.Items.Add(nameValue & "  :  " & strValueStartup & "  --  " & "System.")
             strValueStartup = Nothing
         Next
         arrNameVal2 = Nothing
-        strNameStartup = Nothing
         strValueStartup = Nothing
 
 
@@ -347,11 +342,9 @@ Partial Public Class m_Form
 
     Private Sub mSetStartupOption()
         If Op_Startup.Checked = True Then
-            Dim applicationPath As String
             ' The path of the running executable becomes the TweakuiVN Run value, so this copy
             ' starts at logon.
-            applicationPath = System.Reflection.Assembly.GetExecutingAssembly.Location.ToString()
-            hKey.Set_TextValue(1, Me.KEY_RUN, "TweakuiVN", applicationPath)
+            hKey.Set_TextValue(1, Me.KEY_RUN, "TweakuiVN", System.Reflection.Assembly.GetExecutingAssembly.Location)
         Else
             hKey.Delete_Value(1, Me.KEY_RUN, "TweakuiVN")
         End If
@@ -365,9 +358,7 @@ Partial Public Class m_Form
         ' A relative path resolves against the current directory, not the program folder, so help
         ' is attached only when started from a folder holding Registry.chm.
         If File.Exists("Registry.chm") Then
-            Dim helpPath As String
-            helpPath = Path.GetFullPath("Registry.chm")
-            Me.mHelp.HelpNamespace = helpPath
+            Me.mHelp.HelpNamespace = Path.GetFullPath("Registry.chm")
         End If
     End Sub
 
@@ -441,7 +432,7 @@ Partial Public Class m_Form
             If Not mFullPath Is Nothing And mFullPath.Length > 1 Then
                 ' The Run value is named after the file without its 4-character ".exe". For
                 ' example, "C:\Tools\App.exe" gives "App", and so does "/tools/App.exe".
-                mFileName = mFullPath.ToString.Substring(mFullPath.LastIndexOfAny("\/".ToCharArray()) + 1)
+                mFileName = mFullPath.Substring(mFullPath.LastIndexOfAny("\/".ToCharArray()) + 1)
                 mFileName = mFileName.Substring(0, mFileName.Length - 4)
                 hKey.Set_TextValue(1, Me.KEY_RUN, mFileName, mFullPath)
             End If
