@@ -20,7 +20,7 @@ Partial Public Class m_Form
     Private Sub mSetDesktop()
 
         ' The TrackBar value is stored as text, so a slider value of 400 is written as "400".
-        hKey.Set_TextValue(1, "Control Panel\Desktop", "MenuShowDelay", MenuSpeed.Value.ToString)
+        hKey.Set_TextValue(1, KEY_MENU, "MenuShowDelay", MenuSpeed.Value.ToString)
 
         ' When HideDesktopIcons exists, each icon is written under both NewStartPanel and
         ' ClassicStartMenu, so the choice holds for both Start menu styles. Otherwise the NonEnum
@@ -87,9 +87,9 @@ Partial Public Class m_Form
             hKey.Delete_Value(1, KEY_NONENUM, "{645FF040-5081-101B-9F08-00AA002F954E}")
         End If
         If CheckDesktop.GetItemChecked(5) Then
-            hKey.Set_NumValue(1, "Control Panel\Desktop", "PaintDesktopVersion", 1)
+            hKey.Set_NumValue(1, KEY_DESK, "PaintDesktopVersion", 1)
         Else
-            hKey.Delete_Value(1, "Control Panel\Desktop", "PaintDesktopVersion")
+            hKey.Delete_Value(1, KEY_DESK, "PaintDesktopVersion")
         End If
         If CheckDesktop.GetItemChecked(6) Then
             ' This is written directly under Registry.ClassesRoot rather than through hKey, and

@@ -331,8 +331,8 @@ Partial Public Class m_Form
         ' MenuShowDelay is read as text and parsed with Val, which takes the leading number; for
         ' example "400" gives 400. The result must lie within the trackbar's Minimum..Maximum, or
         ' setting Value throws.
-        If hKey.Get_Value(1, "Control Panel\Desktop", "MenuShowDelay") <> "NULL" Then
-            MenuSpeed.Value = CInt(Val(Registry.CurrentUser.OpenSubKey("Control Panel\Desktop").GetValue("MenuShowDelay")))
+        If hKey.Get_Value(1, KEY_MENU, "MenuShowDelay") <> "NULL" Then
+            MenuSpeed.Value = CInt(Val(Registry.CurrentUser.OpenSubKey(KEY_MENU).GetValue("MenuShowDelay")))
             lblSpeed.Text = "Sau " & MenuSpeed.Value.ToString & " ms"
         End If
         ' When the HideDesktopIcons key exists, the icon states are read from its ClassicStartMenu
@@ -356,7 +356,7 @@ Partial Public Class m_Form
         End If
         ' Items 4 and 5 are always read from the same place, whichever branch ran above.
         CheckDesktop.SetItemChecked(4, hKey.Get_Value(1, KEY_NONENUM, "{645FF040-5081-101B-9F08-00AA002F954E}") = "YES")
-        CheckDesktop.SetItemChecked(5, hKey.Get_Value(1, "Control Panel\Desktop", "PaintDesktopVersion") = "YES")
+        CheckDesktop.SetItemChecked(5, hKey.Get_Value(1, KEY_DESK, "PaintDesktopVersion") = "YES")
         ' Checked only when SortOrderIndex equals 72; any other stored value leaves it unchecked.
         CheckDesktop.SetItemChecked(6, Registry.ClassesRoot.OpenSubKey(KEY_SORT).GetValue("SortOrderIndex") = 72)
     End Sub

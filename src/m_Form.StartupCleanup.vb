@@ -92,7 +92,7 @@ Partial Public Class m_Form
 
         If Me.CheckClear.GetItemChecked(4) = True Then
             '6. Clear the Cookies
-            hKey.Set_NumValue(1, "Software\Microsoft\Windows\CurrentVersion\Internet Settings\Cache", "Persistent", 0)
+            hKey.Set_NumValue(1, Me.KEY_CACHE, "Persistent", 0)
 
             '7. Xoa Cache
             Dim mValueFiles As String = Registry.CurrentUser.OpenSubKey(Me.KEY_SHELL).GetValue("Cache")
