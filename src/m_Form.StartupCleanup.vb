@@ -76,7 +76,7 @@ Partial Public Class m_Form
         End If
 
         If Me.CheckClear.GetItemChecked(3) = True Then
-            '10. Clear Entries under Address bar on Internet Explorer Toolbar
+            'Clear Entries under Address bar on Internet Explorer Toolbar
             'GetValueName Hive Current_User, Subkey TypedURLs, return all ValueName from this Subkey
             Dim mNameKey As String()
             Dim mValueNameKey As String
@@ -91,10 +91,10 @@ Partial Public Class m_Form
         End If
 
         If Me.CheckClear.GetItemChecked(4) = True Then
-            '6. Clear the Cookies
+            'Clear the Cookies
             hKey.Set_NumValue(1, Me.KEY_CACHE, "Persistent", 0)
 
-            '7. Xoa Cache
+            'Xoa Cache
             Dim mValueFiles As String = Registry.CurrentUser.OpenSubKey(Me.KEY_SHELL).GetValue("Cache")
             Dim arrFiles() As String = Directory.GetFiles(mValueFiles)
             ' A file that cannot be deleted, for example one in use, is kept and the loop goes on.
@@ -122,7 +122,7 @@ Partial Public Class m_Form
         End If
 
         If Me.CheckClear.GetItemChecked(6) = True Then
-            '10. Delete Entries on Last-Visited List
+            'Delete Entries on Last-Visited List
             If Not Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\ComDlg32\LastVisitedMRU") Is Nothing Then
                 Dim mNameKey As String()
                 Dim mValueNameKey As String
@@ -150,7 +150,7 @@ Partial Public Class m_Form
             End If
         End If
 
-        '10. Clear Last Key in the Regedit
+        'Clear Last Key in the Regedit
         If Me.CheckClear.GetItemChecked(7) = True Then
             Try
                 ' Resetting LastKey makes Regedit open at the root. A missing Regedit key is
@@ -162,7 +162,7 @@ Partial Public Class m_Form
         End If
 
         If Me.CheckClear.GetItemChecked(8) = True Then
-            '10. Xoa File trong Mục Temp
+            'Xoa File trong Mục Temp
             Try
                 Dim arrFile() As String
                 Dim mFile As String
@@ -202,7 +202,7 @@ Partial Public Class m_Form
     ''' </summary>
     Private Sub mGetRun()
         '+++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++
-        '12. Lấy mục Start Menu của user và system
+        'Lấy mục Start Menu của user và system
         '+++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++
         Me.CheckStartup.Items.Clear()
         Dim mStartupValue, mSCurrentValue As String
@@ -246,7 +246,7 @@ Partial Public Class m_Form
         mFileName = Nothing
 
         '+++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++
-        '13. Lay muc Run Reg cua user
+        'Lay muc Run Reg cua user
         '+++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++
         Dim arrNameVal() As String = Registry.CurrentUser.OpenSubKey(Me.KEY_RUN).GetValueNames
         ' Names are sorted within each source. The sources are appended in a fixed order: user
